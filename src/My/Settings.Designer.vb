@@ -43,6 +43,18 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("True")>  _
+        Public Property first() As Boolean
+            Get
+                Return CType(Me("first"),Boolean)
+            End Get
+            Set
+                Me("first") = value
+            End Set
+        End Property
     End Class
 End Namespace
 
