@@ -696,7 +696,7 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>ALL USERS" And Listview1.SelectedItems(0).Text = "No" Then
             Try
 
-                File.Move(Application.StartupPath & "\disabledallusers\" & Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                File.Move(Application.StartupPath & "\disabledallusers\" & Listview1.SelectedItems(0).SubItems(1).Text, WinPath & "\Documents and Settings\All Users\Start Menu\Programs\Startup\" & Listview1.SelectedItems(0).SubItems(1).Text)
                 MsgBox("Startup entry enabled successfully!", MsgBoxStyle.Information, Nothing)
 
             Catch ex As Exception
@@ -714,7 +714,7 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>USER" And Listview1.SelectedItems(0).Text = "No" Then
             Try
 
-                File.Move(Application.StartupPath & "\disableduser\" & Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                File.Move(Application.StartupPath & "\disableduser\" & Listview1.SelectedItems(0).SubItems(1).Text, startup & "\" & Listview1.SelectedItems(0).SubItems(1).Text)
                 MsgBox("Startup entry enabled successfully!", MsgBoxStyle.Information, Nothing)
 
             Catch ex As Exception
@@ -739,5 +739,9 @@ Public Class Form2
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         Me.Close()
+    End Sub
+
+    Private Sub PictureBox2_Click(sender As Object, e As System.EventArgs) Handles PictureBox2.Click
+        Form4.ShowDialog()
     End Sub
 End Class

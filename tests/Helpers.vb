@@ -66,15 +66,15 @@ Module Helpers
 
     ''' <summary>
     ''' Runs the action and closes each modal dialog it opens with the given answer; returns the
-    ''' dialogs' captions.
+    ''' dialogs.
     ''' </summary>
-    Public Function Answer(result As DialogResult, action As Action, Optional main As Form = Nothing) As List(Of String)
-        Dim seen As New List(Of String)
+    Public Function Answer(result As DialogResult, action As Action, Optional main As Form = Nothing) As List(Of Form)
+        Dim seen As New List(Of Form)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()
                                    For Each d As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                        If d.Modal AndAlso d IsNot main Then
-                                           seen.Add(d.Text)
+                                           seen.Add(d)
                                            d.DialogResult = result
                                        End If
                                    Next
