@@ -58,10 +58,21 @@ Module Helpers
         Return List(f).Items.Cast(Of ListViewItem)().Select(Function(i) String.Join("|", i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray()
     End Function
 
+    ''' <summary>Makes the row with this name the only selected one.</summary>
+    Public Sub Pick(f As Form, name As String)
+        List(f).SelectedItems.Clear()
+        List(f).Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = name).Selected = True
+    End Sub
+
     ''' <summary>Selects the row with this name and clicks a context menu item.</summary>
     Public Sub Click(f As Form, name As String, item As String)
-        List(f).Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = name).Selected = True
+        Pick(f, name)
         List(f).ContextMenuStrip.Items(item).PerformClick()
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's mouse would, through its On... method.</summary>
+    Public Sub Raise(c As Control, method As String, e As EventArgs)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     ''' <summary>

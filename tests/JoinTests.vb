@@ -18,10 +18,12 @@ Public Class JoinTests
     End Sub
 
     <Fact>
-    Public Sub DisabledStartupFileIsEnabledBackIntoItsFolder()
+    Public Sub StartupFileIsDisabledIntoTheProgramFolderAndEnabledBack()
         File.WriteAllText(Path.Combine(AllUsers, "tool.cmd"), "")
         Dim f = ShowMain()
         Answer(DialogResult.OK, Sub() Click(f, "tool.cmd", "DisableToolStripMenuItem"), f)
+        Assert.False(File.Exists(Path.Combine(AllUsers, "tool.cmd")))
+        Assert.Equal({"No|tool.cmd|Startup folder>ALL USERS|" & Path.Combine(DisabledAllUsers, "tool.cmd")}, Rows(f))
         Answer(DialogResult.OK, Sub() Click(f, "tool.cmd", "DisableToolStripMenuItem"), f)
         Assert.True(File.Exists(Path.Combine(AllUsers, "tool.cmd")))
         Assert.Equal({"Yes|tool.cmd|Startup folder>ALL USERS|" & Path.Combine(AllUsers, "tool.cmd")}, Rows(f))
@@ -32,7 +34,7 @@ Public Class JoinTests
     Public Sub IconClickOpensTheAboutWindowWithTheProductVersion()
         Dim f = ShowMain()
         Dim icon As PictureBox = f.Controls("FormMenu").Controls("PictureBox2")
-        Dim about = Answer(DialogResult.OK, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(icon, {EventArgs.Empty}), f).Single()
+        Dim about = Answer(DialogResult.OK, Sub() Raise(icon, "OnClick", EventArgs.Empty), f).Single()
         Assert.IsType(Of DrateBex.Form4)(about)
         Assert.Equal("1.2.0.0", about.Controls("Label4").Text)
         f.Close()
