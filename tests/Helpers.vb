@@ -70,16 +70,16 @@ Module Helpers
         List(f).ContextMenuStrip.Items(item).PerformClick()
     End Sub
 
-    ''' <summary>Raises a control's event as the user's mouse would, through its On... method.</summary>
-    Public Sub Raise(c As Control, method As String, e As EventArgs)
-        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {e})
+    ''' <summary>Hands a control user input as Windows Forms does, through its protected method.</summary>
+    Public Sub Raise(c As Control, method As String, arg As Object)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {arg})
     End Sub
 
     ''' <summary>
-    ''' Runs the action and closes each modal dialog it opens with the given answer; returns the
-    ''' dialogs.
+    ''' Runs the action and closes each modal dialog it opens over the main window with the given
+    ''' answer; returns the dialogs.
     ''' </summary>
-    Public Function Answer(result As DialogResult, action As Action, Optional main As Form = Nothing) As List(Of Form)
+    Public Function Answer(result As DialogResult, action As Action, main As Form) As List(Of Form)
         Dim seen As New List(Of Form)
         Using t As New Timer With {.Interval = 100}
             AddHandler t.Tick, Sub()

@@ -11,8 +11,7 @@ Public Class JoinTests
     Public Sub KeyTRefreshesTheList()
         Dim f = ShowMain()
         Plant(Registry.CurrentUser, Run, "late", "C:\late.exe")
-        Dim key = Message.Create(List(f).Handle, &H102, New IntPtr(AscW("t"c)), IntPtr.Zero)
-        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(List(f), {key})
+        Raise(List(f), "WndProc", Message.Create(List(f).Handle, &H102, New IntPtr(AscW("t"c)), IntPtr.Zero))
         Assert.Contains("Yes|late|HKCU>RUN|C:\late.exe", Rows(f))
         f.Close()
     End Sub
