@@ -364,8 +364,9 @@ Public Class Form2
     Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
         If Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUN" And Listview1.SelectedItems(0).Text = "Yes" Then
             Dim rk As String
-            Dim lkw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            Dim lkw As Microsoft.Win32.RegistryKey = Nothing
             Try
+                lkw = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
                 ' 6 is the Yes result of MsgBox. rk is a String, so the comparison relies on loose
                 ' conversion of "6" back to a number.
@@ -381,7 +382,7 @@ Public Class Form2
             End Try
             ' Close runs whether the user answered Yes, No, or the delete failed, because it sits
             ' after the Try.
-            lkw.Close()
+            If lkw IsNot Nothing Then lkw.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUN" And Listview1.SelectedItems(0).Text = "Yes" Then
             Dim rk As String
@@ -400,8 +401,9 @@ Public Class Form2
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
             Dim rk As String
-            Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
+            Dim lkwo As Microsoft.Win32.RegistryKey = Nothing
             Try
+                lkwo = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
                 If rk = 6 Then
 
@@ -411,7 +413,7 @@ Public Class Form2
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Critical, Nothing)
             End Try
-            lkwo.Close()
+            If lkwo IsNot Nothing Then lkwo.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
             Dim rk As String
@@ -566,10 +568,10 @@ Public Class Form2
             Try
                 Dim dhlm As Microsoft.Win32.RegistryKey
                 Dim lkw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-                ' Passing False to DeleteValue means an already-missing value does not throw.
-                lkw.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhlm = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLM", True)
                 dhlm.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                ' Passing False to DeleteValue means an already-missing value does not throw.
+                lkw.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkw.Close()
                 dhlm.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -582,10 +584,10 @@ Public Class Form2
             Try
                 Dim dhcu As Microsoft.Win32.RegistryKey
                 Dim lku As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-                lku.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
 
                 dhcu = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCU", True)
                 dhcu.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                lku.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lku.Close()
                 dhcu.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -597,9 +599,9 @@ Public Class Form2
             Try
                 Dim dhclm As Microsoft.Win32.RegistryKey
                 Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
-                lkuo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhclm = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLMonce", True)
                 dhclm.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                lkuo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkuo.Close()
                 dhclm.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -613,9 +615,9 @@ Public Class Form2
             Try
                 Dim dhccu As Microsoft.Win32.RegistryKey
                 Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
-                lkwo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhccu = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCUonce", True)
                 dhccu.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                lkwo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkwo.Close()
                 dhccu.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -628,9 +630,9 @@ Public Class Form2
             Try
                 Dim lkw As Microsoft.Win32.RegistryKey
                 Dim dhlm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLM", True)
-                dhlm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkw = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                 lkw.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                dhlm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
 
                 dhlm.Close()
                 lkw.Close()
@@ -643,9 +645,9 @@ Public Class Form2
             Try
                 Dim lku As Microsoft.Win32.RegistryKey
                 Dim dhcu As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCU", True)
-                dhcu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lku = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                 lku.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                dhcu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhcu.Close()
                 lku.Close()
                 MsgBox("Startup entry enabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -657,9 +659,9 @@ Public Class Form2
             Try
                 Dim lkwo As Microsoft.Win32.RegistryKey
                 Dim dhclm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLMonce", True)
-                dhclm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkwo = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 lkwo.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                dhclm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhclm.Close()
                 lkwo.Close()
                 MsgBox("Startup entry enabled successfully!", MsgBoxStyle.Information, Nothing)
@@ -671,9 +673,9 @@ Public Class Form2
             Try
                 Dim lkuo As Microsoft.Win32.RegistryKey
                 Dim dhccu As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCUonce", True)
-                dhccu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 lkuo = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 lkuo.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
+                dhccu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                 dhccu.Close()
                 lkuo.Close()
                 MsgBox("Startup entry enabled successfully!", MsgBoxStyle.Information, Nothing)

@@ -27,6 +27,14 @@ Public Class JobTests
             Assert.Equal("C:\" & c.Item3 & ".exe", Value(c.Item1, c.Item2, c.Item3 & "x"))
             Assert.Null(Value(Registry.CurrentUser, Store & c.Item3, c.Item3 & "x"))
         Next
+        ' A move whose destination key is missing fails and leaves the entry where it was
+        Registry.CurrentUser.DeleteSubKeyTree(Store & "HKCU")
+        Answer(DialogResult.OK, Sub() Click(f, "HKCUx", "DisableToolStripMenuItem"), f)
+        Assert.Equal("C:\HKCU.exe", Value(Registry.CurrentUser, Run, "HKCUx"))
+        Answer(DialogResult.OK, Sub() Click(f, "HKLMx", "DisableToolStripMenuItem"), f)
+        Registry.LocalMachine.DeleteSubKeyTree(Run)
+        Answer(DialogResult.OK, Sub() Click(f, "HKLMx", "DisableToolStripMenuItem"), f)
+        Assert.Equal("C:\HKLM.exe", Value(Registry.CurrentUser, Store & "HKLM", "HKLMx"))
         f.Close()
     End Sub
 
