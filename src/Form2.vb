@@ -289,11 +289,7 @@ Public Class Form2
         End If
     End Sub
 
-    ''' <summary>
-    ''' This is the menu item captioned "Refresh". RefreshToolStripMenuItem is captioned "Open
-    ''' Folder".
-    ''' </summary>
-    Private Sub RefrshToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RefrshToolStripMenuItem.Click
+    Private Sub RefreshToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RefreshToolStripMenuItem.Click
         Try
             getkeys()
             getstart()
@@ -327,7 +323,7 @@ Public Class Form2
     ''' exception, including a folder that Process.Start cannot open, is reported as "Directory not
     ''' found".
     ''' </summary>
-    Private Sub RefreshToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles RefreshToolStripMenuItem.Click
+    Private Sub OpenFolderToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles OpenFolderToolStripMenuItem.Click
         Try
             Dim path As String
             Dim p1 As Integer

@@ -61,7 +61,7 @@ Public Class JobTests
     Public Sub OpenFolderWithoutADrivePathSaysDirectoryNotFound()
         Plant(Registry.LocalMachine, RunOnce, "once", "cleanup.cmd")
         Dim f = ShowMain()
-        Dim shown = Answer(DialogResult.OK, Sub() Click(f, "once", "RefreshToolStripMenuItem"), f)
+        Dim shown = Answer(DialogResult.OK, Sub() Click(f, "once", "OpenFolderToolStripMenuItem"), f)
         Assert.Equal("Directory not found", shown.Single().Text)
         f.Close()
     End Sub
