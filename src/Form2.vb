@@ -41,7 +41,7 @@ Public Class Form2
     ''' <summary>
     ''' Pressing "t" reloads the list, the same as the Refresh menu item.
     ''' </summary>
-    Private Sub Form1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
+    Private Sub Form2_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = "t"c Then
             Try
                 getkeys()
@@ -57,7 +57,7 @@ Public Class Form2
     ''' CreateSubKey also opens a key that already exists, so running this again does no harm. Any
     ''' failure is ignored, and later disable attempts on a missing store then fail with a message.
     ''' </summary>
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If My.Settings.first = True Then
             Try
                 My.Computer.Registry.CurrentUser.CreateSubKey("Software\Xvirusstartup")
