@@ -173,13 +173,11 @@ Public Class Form2
         On Error Resume Next
 
         Dim iC As Integer
-        ' In this method lkuo holds HKLM RunOnce and lkwo holds HKCU RunOnce. The Delete and
-        ' Disable handlers use those two names the other way round. OpenSubKey returns Nothing for
-        ' a missing key, which the Is Nothing checks below rely on.
+        ' OpenSubKey returns Nothing for a missing key, which the Is Nothing checks below rely on.
         Dim lkw As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
         Dim lku As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")
-        Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce")
-        Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce")
+        Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce")
+        Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce")
 
         ' Disabled registry entries live under HKCU in one subkey per source, with the original
         ' value name and command text. They are listed as "No" with the same type tag as their
@@ -213,28 +211,28 @@ Public Class Form2
             lku.Close()
 
         End If
-        If lkuo Is Nothing Then
-        Else
-            For iC = 0 To lkuo.ValueCount - 1
-                Dim x3 As New ListViewItem("Yes")
-                x3.SubItems.Add(lkuo.GetValueNames()(iC))
-                x3.SubItems.Add("HKLM>RUNONCE")
-                x3.SubItems.Add(lkuo.GetValue(lkuo.GetValueNames().GetValue(iC)))
-                Listview1.Items.Add(x3)
-            Next iC
-            lkuo.Close()
-
-        End If
         If lkwo Is Nothing Then
         Else
             For iC = 0 To lkwo.ValueCount - 1
-                Dim x4 As New ListViewItem("Yes")
-                x4.SubItems.Add(lkwo.GetValueNames()(iC))
-                x4.SubItems.Add("HKCU>RUNONCE")
-                x4.SubItems.Add(lkwo.GetValue(lkwo.GetValueNames().GetValue(iC)))
-                Listview1.Items.Add(x4)
+                Dim x3 As New ListViewItem("Yes")
+                x3.SubItems.Add(lkwo.GetValueNames()(iC))
+                x3.SubItems.Add("HKLM>RUNONCE")
+                x3.SubItems.Add(lkwo.GetValue(lkwo.GetValueNames().GetValue(iC)))
+                Listview1.Items.Add(x3)
             Next iC
             lkwo.Close()
+
+        End If
+        If lkuo Is Nothing Then
+        Else
+            For iC = 0 To lkuo.ValueCount - 1
+                Dim x4 As New ListViewItem("Yes")
+                x4.SubItems.Add(lkuo.GetValueNames()(iC))
+                x4.SubItems.Add("HKCU>RUNONCE")
+                x4.SubItems.Add(lkuo.GetValue(lkuo.GetValueNames().GetValue(iC)))
+                Listview1.Items.Add(x4)
+            Next iC
+            lkuo.Close()
 
         End If
         If dhlm Is Nothing Then
@@ -594,11 +592,11 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
             Try
                 Dim dhclm As Microsoft.Win32.RegistryKey
-                Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
+                Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 dhclm = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLMonce", True)
                 dhclm.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
-                lkuo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
-                lkuo.Close()
+                lkwo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
+                lkwo.Close()
                 dhclm.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
 
@@ -610,11 +608,11 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
             Try
                 Dim dhccu As Microsoft.Win32.RegistryKey
-                Dim lkwo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
+                Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 dhccu = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCUonce", True)
                 dhccu.SetValue(Listview1.SelectedItems(0).SubItems(1).Text, Listview1.SelectedItems(0).SubItems(3).Text)
-                lkwo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
-                lkwo.Close()
+                lkuo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
+                lkuo.Close()
                 dhccu.Close()
                 MsgBox("Startup entry disabled successfully!", MsgBoxStyle.Information, Nothing)
 
