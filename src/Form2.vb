@@ -357,14 +357,12 @@ Public Class Form2
     ''' </summary>
     Private Sub DeleteToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
         If Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUN" And Listview1.SelectedItems(0).Text = "Yes" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim lkw As Microsoft.Win32.RegistryKey = Nothing
             Try
                 lkw = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                ' 6 is the Yes result of MsgBox. rk is a String, so the comparison relies on loose
-                ' conversion of "6" back to a number.
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     lkw.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -379,11 +377,11 @@ Public Class Form2
             If lkw IsNot Nothing Then lkw.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUN" And Listview1.SelectedItems(0).Text = "Yes" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim lku As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     lku.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -394,12 +392,12 @@ Public Class Form2
             lku.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim lkwo As Microsoft.Win32.RegistryKey = Nothing
             Try
                 lkwo = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     lkwo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -410,11 +408,11 @@ Public Class Form2
             If lkwo IsNot Nothing Then lkwo.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUNONCE" And Listview1.SelectedItems(0).Text = "Yes" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim lkuo As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\RunOnce", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     lkuo.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -425,11 +423,11 @@ Public Class Form2
             lkuo.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUN" And Listview1.SelectedItems(0).Text = "No" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim dhlm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLM", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     dhlm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -440,11 +438,11 @@ Public Class Form2
             dhlm.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUN" And Listview1.SelectedItems(0).Text = "No" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim dhcu As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCU", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     dhcu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -455,11 +453,11 @@ Public Class Form2
             dhcu.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKLM>RUNONCE" And Listview1.SelectedItems(0).Text = "No" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim dhclm As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKLMonce", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     dhclm.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -470,11 +468,11 @@ Public Class Form2
             dhclm.Close()
 
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "HKCU>RUNONCE" And Listview1.SelectedItems(0).Text = "No" Then
-            Dim rk As String
+            Dim rk As MsgBoxResult
             Dim dhccu As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Xvirusstartup\Disabled\HKCUonce", True)
             Try
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     dhccu.DeleteValue(Listview1.SelectedItems(0).SubItems(1).Text, False)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -488,9 +486,9 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>ALL USERS" And Listview1.SelectedItems(0).Text = "Yes" Then
             Try
 
-                Dim rk As String
+                Dim rk As MsgBoxResult
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
                     System.IO.File.Delete(Listview1.SelectedItems(0).SubItems(3).Text)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
                 End If
@@ -500,9 +498,9 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>ALL USERS" And Listview1.SelectedItems(0).Text = "No" Then
             Try
 
-                Dim rk As String
+                Dim rk As MsgBoxResult
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     System.IO.File.Delete(Listview1.SelectedItems(0).SubItems(3).Text)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -513,9 +511,9 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>USER" And Listview1.SelectedItems(0).Text = "Yes" Then
             Try
 
-                Dim rk As String
+                Dim rk As MsgBoxResult
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     System.IO.File.Delete(Listview1.SelectedItems(0).SubItems(3).Text)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
@@ -526,9 +524,9 @@ Public Class Form2
         ElseIf Listview1.SelectedItems(0).SubItems(2).Text = "Startup folder>USER" And Listview1.SelectedItems(0).Text = "No" Then
             Try
 
-                Dim rk As String
+                Dim rk As MsgBoxResult
                 rk = MsgBox("Are you sure?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Nothing)
-                If rk = 6 Then
+                If rk = MsgBoxResult.Yes Then
 
                     System.IO.File.Delete(Listview1.SelectedItems(0).SubItems(3).Text)
                     MsgBox("Startup entry deleted successfully!", MsgBoxStyle.Information, Nothing)
