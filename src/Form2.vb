@@ -12,7 +12,7 @@ Imports Microsoft.Win32
 Public Class Form2
 
     Dim WinPath As String = Environment.GetEnvironmentVariable("SystemDrive")
-    Dim startup As String = [Environment].GetFolderPath(Environment.SpecialFolder.Startup)
+    Dim startup As String = Environment.GetFolderPath(Environment.SpecialFolder.Startup)
     Dim drag As Boolean
     Dim mousex As Integer
     Dim mousey As Integer
@@ -98,7 +98,6 @@ Public Class Form2
     ''' or unreadable folder only drops its own rows.
     ''' </summary>
     Private Sub getstart()
-        Dim startfup As String = startup
         ' WinPath holds the SystemDrive value, for example "C:", with no trailing backslash, so
         ' the path is joined with a leading "\". If this folder does not exist, GetFiles throws
         ' and the Try below swallows it, so no all-users rows appear.
@@ -108,7 +107,7 @@ Public Class Form2
 
         Try
 
-            For Each file As String In Directory.GetFiles(startfup)
+            For Each file As String In Directory.GetFiles(startup)
                 ' The test runs on the full path, so any file whose path contains "desktop.ini" is
                 ' skipped. The disabled stores have no such filter.
                 If file.Contains("desktop.ini") Then Continue For
@@ -193,7 +192,7 @@ Public Class Form2
                 Dim x1 As New ListViewItem("Yes")
                 x1.SubItems.Add(lkw.GetValueNames()(iC))
                 x1.SubItems.Add("HKLM>RUN")
-                x1.SubItems.Add(lkw.GetValue(lkw.GetValueNames().GetValue(iC)))
+                x1.SubItems.Add(lkw.GetValue(lkw.GetValueNames()(iC)))
                 Listview1.Items.Add(x1)
             Next iC
             lkw.Close()
@@ -205,7 +204,7 @@ Public Class Form2
                 Dim x2 As New ListViewItem("Yes")
                 x2.SubItems.Add(lku.GetValueNames()(iC))
                 x2.SubItems.Add("HKCU>RUN")
-                x2.SubItems.Add(lku.GetValue(lku.GetValueNames().GetValue(iC)))
+                x2.SubItems.Add(lku.GetValue(lku.GetValueNames()(iC)))
                 Listview1.Items.Add(x2)
             Next iC
             lku.Close()
@@ -217,7 +216,7 @@ Public Class Form2
                 Dim x3 As New ListViewItem("Yes")
                 x3.SubItems.Add(lkwo.GetValueNames()(iC))
                 x3.SubItems.Add("HKLM>RUNONCE")
-                x3.SubItems.Add(lkwo.GetValue(lkwo.GetValueNames().GetValue(iC)))
+                x3.SubItems.Add(lkwo.GetValue(lkwo.GetValueNames()(iC)))
                 Listview1.Items.Add(x3)
             Next iC
             lkwo.Close()
@@ -229,7 +228,7 @@ Public Class Form2
                 Dim x4 As New ListViewItem("Yes")
                 x4.SubItems.Add(lkuo.GetValueNames()(iC))
                 x4.SubItems.Add("HKCU>RUNONCE")
-                x4.SubItems.Add(lkuo.GetValue(lkuo.GetValueNames().GetValue(iC)))
+                x4.SubItems.Add(lkuo.GetValue(lkuo.GetValueNames()(iC)))
                 Listview1.Items.Add(x4)
             Next iC
             lkuo.Close()
@@ -241,7 +240,7 @@ Public Class Form2
                 Dim d1 As New ListViewItem("No")
                 d1.SubItems.Add(dhlm.GetValueNames()(iC))
                 d1.SubItems.Add("HKLM>RUN")
-                d1.SubItems.Add(dhlm.GetValue(dhlm.GetValueNames().GetValue(iC)))
+                d1.SubItems.Add(dhlm.GetValue(dhlm.GetValueNames()(iC)))
                 Listview1.Items.Add(d1)
             Next iC
             dhlm.Close()
@@ -253,7 +252,7 @@ Public Class Form2
                 Dim d2 As New ListViewItem("No")
                 d2.SubItems.Add(dhcu.GetValueNames()(iC))
                 d2.SubItems.Add("HKCU>RUN")
-                d2.SubItems.Add(dhcu.GetValue(dhcu.GetValueNames().GetValue(iC)))
+                d2.SubItems.Add(dhcu.GetValue(dhcu.GetValueNames()(iC)))
                 Listview1.Items.Add(d2)
             Next iC
             dhcu.Close()
@@ -265,7 +264,7 @@ Public Class Form2
                 Dim d3 As New ListViewItem("No")
                 d3.SubItems.Add(dhclm.GetValueNames()(iC))
                 d3.SubItems.Add("HKLM>RUNONCE")
-                d3.SubItems.Add(dhclm.GetValue(dhclm.GetValueNames().GetValue(iC)))
+                d3.SubItems.Add(dhclm.GetValue(dhclm.GetValueNames()(iC)))
                 Listview1.Items.Add(d3)
             Next iC
             dhclm.Close()
@@ -279,7 +278,7 @@ Public Class Form2
                 Dim d4 As New ListViewItem("No")
                 d4.SubItems.Add(dhccu.GetValueNames()(iC))
                 d4.SubItems.Add("HKCU>RUNONCE")
-                d4.SubItems.Add(dhccu.GetValue(dhccu.GetValueNames().GetValue(iC)))
+                d4.SubItems.Add(dhccu.GetValue(dhccu.GetValueNames()(iC)))
                 Listview1.Items.Add(d4)
             Next iC
             dhccu.Close()
