@@ -337,8 +337,7 @@ Public Class Form2
                 ' Mid(path, 1, 9) gives "C:\Tools\". With a leading quote, as in
                 ' """C:\Tools\app.exe"" /x", p1 = 2, p2 = 9, and Mid(path, 2, 9) still gives
                 ' "C:\Tools\", skipping the quote.
-                Dim pp As String = Mid(path, p1, (p2 - (p1 - 2)))
-                System.Diagnostics.Process.Start(pp)
+                System.Diagnostics.Process.Start(Mid(path, p1, (p2 - (p1 - 2))))
             Else
                 MsgBox("Directory not found!", MsgBoxStyle.Information, "Directory not found")
             End If
